@@ -1,6 +1,8 @@
 Public Class frmAbout
     Private Sub frmAbout_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        lblName.Text = Me.GetType.Assembly.GetName.Name
-        lblVersion.Text = "Version " & Me.GetType.Assembly.GetName.Version.ToString
+        Dim assemblyName As System.Reflection.AssemblyName = Me.GetType.Assembly.GetName
+
+        lblName.Text = assemblyName.Name
+        lblVersion.Text = "Version " & assemblyName.Version.ToString
     End Sub
 End Class
