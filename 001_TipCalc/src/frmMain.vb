@@ -1,7 +1,8 @@
 Public Class frmMain
     Private Sub txtSubTotal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSubTotal.TextChanged
-        ' Setting the text fires this handler again, now with numeric text.
-        If Not IsNumeric(txtSubTotal.Text) Then
+        ' Setting the text fires this handler again, now with numeric text. Text that more typing
+        ' can still make a number, such as an emptied field or a leading ".", is left to be finished.
+        If Not IsNumeric(txtSubTotal.Text) And Not IsNumeric(txtSubTotal.Text & "0") Then
             txtSubTotal.Text = "0.00"
         End If
 
@@ -27,9 +28,9 @@ Public Class frmMain
     End Sub
 
     Private Sub frmMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        ' Runs whenever the form regains focus, such as after a dialog closes, resetting the tip
-        ' to 0%.
-        cbTip.SelectedIndex = 0
+        ' Runs whenever the form regains focus, such as after a dialog closes; the tip the user
+        ' picked stays, and 0% is set only when none is picked.
+        If cbTip.SelectedIndex = -1 Then cbTip.SelectedIndex = 0
 
         Call subInitSecurity()
     End Sub

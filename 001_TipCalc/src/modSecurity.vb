@@ -215,12 +215,12 @@ ShowError:
     Public Sub subUpdateRegistryKey(ByVal strKeyPath As String)
         On Error GoTo ShowError
 
-        Registry.LocalMachine.CreateSubKey(strKeyPath)
+        Dim myRegistryKey As RegistryKey = Registry.LocalMachine.CreateSubKey(strKeyPath)
 
-        'Closes the key
-        Registry.LocalMachine.Close()
         'Commits the changes to the key
-        Registry.LocalMachine.Flush()
+        myRegistryKey.Flush()
+        'Closes the key
+        myRegistryKey.Close()
 
         Exit Sub
 ShowError:
@@ -239,11 +239,11 @@ ShowError:
         'Sets the value of the key.
         myRegistryKey.SetValue(strKeyValueName, strKeyValue)
 
-        'Closes the key
-        myRegistryKey.Close()
-
         'Commits the changes to the key
         myRegistryKey.Flush()
+
+        'Closes the key
+        myRegistryKey.Close()
 
         Exit Sub
 ShowError:
@@ -263,11 +263,11 @@ ShowError:
         If Not myRegistryKey Is Nothing Then
             funGetRegistryKey = CStr(myRegistryKey.GetValue(strKeyValueName))
 
-            'Closes the key
-            myRegistryKey.Close()
-
             'Commits the changes to the key
             myRegistryKey.Flush()
+
+            'Closes the key
+            myRegistryKey.Close()
         Else
             Return ""
         End If

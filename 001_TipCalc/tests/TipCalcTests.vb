@@ -75,6 +75,10 @@ Public Class TipCalcTests
                        main.cbTip.SelectedItem = "15%"
                        main.mnuCalculate.PerformClick()
                        Assert.Equal({"12.00", "92.00", "6.00", "46.00"}, results())
+                       ' Coming back to the window, as after a dialog, keeps the tip and the results.
+                       main.GetType.GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {EventArgs.Empty})
+                       Assert.Equal("15%", main.cbTip.Text)
+                       Assert.Equal({"12.00", "92.00", "6.00", "46.00"}, results())
 
                        main.nudNumPeople.Value = 3
                        Assert.Equal(cleared, results())
@@ -82,6 +86,11 @@ Public Class TipCalcTests
                        main.cbTip.SelectedItem = "20%"
                        Assert.Equal(cleared, results())
                        main.mnuCalculate.PerformClick()
+                       ' An amount being typed anew stays as typed; text that cannot become one is reset.
+                       For Each typed In {"", ".", ".5"}
+                           main.txtSubTotal.Text = typed
+                           Assert.Equal(typed, main.txtSubTotal.Text)
+                       Next
                        main.txtSubTotal.Text = "abc"
                        Assert.Equal("0.00", main.txtSubTotal.Text)
                        Assert.Equal(cleared, results())

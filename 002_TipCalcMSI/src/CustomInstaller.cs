@@ -85,10 +85,12 @@ namespace TipCalcMSI
                 // Waiting here keeps the runtime install finished before the app install starts;
                 // the app's .ini is only run after the runtime's manager process exits.
                 p.WaitForExit();
+                p.Close();
 
                 psi = new System.Diagnostics.ProcessStartInfo(ceAppManagerPath, @"""" + Path.Combine(appInstallDir, CEAPPMGR_INI_FILE) + @"""");
                 p = System.Diagnostics.Process.Start(psi);
                 p.WaitForExit();
+                p.Close();
 			}
 		}
 
