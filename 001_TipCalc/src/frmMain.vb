@@ -42,7 +42,7 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuCalculate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCalculate.Click
-        On Error GoTo Err
+        On Error GoTo ShowError
 
         ' Strips the trailing "%" from the tip choice, so "15%" gives 0.15 and an 80.00 bill gives
         ' a 12.00 tip.
@@ -54,7 +54,7 @@ Public Class frmMain
 
         Exit Sub
 
-Err:    MsgBox("Error:" & vbLf & Err.Description)
+ShowError: MsgBox("Error:" & vbLf & Err.Description)
     End Sub
 
     Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
